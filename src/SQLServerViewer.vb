@@ -136,10 +136,8 @@ Public Class SQLServerViewer
                 Me.Refresh()
                 Dim con As SqlConnection = _
                     New SqlConnection("data source=" & ComboBox4.Text & ";initial catalog=" & site & ";User ID=" & TextBox3.Text & ";Password=" & TextBox4.Text & ";Connect Timeout=120")
-                ' This open is outside the inner Try, so a database that can't be opened ends the
-                ' whole run through the outer handler and is not added to TextBox8.
-                con.Open()
                 Try
+                    con.Open()
                     'Code to load the DB selected
                     Dim strSQL As String = (TextBox6.Text)
 
@@ -187,7 +185,7 @@ Public Class SQLServerViewer
 
         For Each row As DataGridViewRow In DataGridView2.Rows
             If Not row.IsNewRow Then
-                TextBox9.Text = TextBox9.Text & row.Cells(0).Value.ToString & vbNewLine
+                TextBox9.Text = TextBox9.Text & vbNewLine & row.Cells(0).Value.ToString
             End If
         Next
         TextBox9.Text = TextBox9.Text.Trim
@@ -406,7 +404,7 @@ Public Class SQLServerViewer
             If Not row.IsNewRow Then
                 ' TextBox11 is the list Button7 runs against; names are appended after whatever it
                 ' already holds.
-                TextBox11.Text = TextBox11.Text & row.Cells(0).Value.ToString & vbNewLine
+                TextBox11.Text = TextBox11.Text & vbNewLine & row.Cells(0).Value.ToString
             End If
         Next
         TextBox11.Text = TextBox11.Text.Trim
