@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 ' The tests share one SQL Server stand-in, so they run one at a time.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
@@ -70,7 +68,8 @@ Module Driver
         Next
     End Sub
 
+    ''' <summary>The box's lines, less the line break that starts or ends it.</summary>
     Function Lines(box As TextBox) As String()
-        Return box.Text.Split({vbCrLf, vbLf}, StringSplitOptions.RemoveEmptyEntries)
+        Return box.Text.Trim().Split({vbCrLf}, StringSplitOptions.None)
     End Function
 End Module

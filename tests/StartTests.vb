@@ -1,5 +1,3 @@
-Imports Microsoft.Office.Interop
-
 Public Class StartTests
     <Fact>
     Public Sub FormStartsWithTabsHiddenAndScriptsLoaded()

@@ -81,7 +81,7 @@ Class Session
                     Case &H12 ' PRELOGIN: version 15.0.2000, encryption not supported, no MARS.
                         out.Write(New Byte() {0, 0, 21, 0, 6, 1, 0, 27, 0, 1, 2, 0, 28, 0, 1, 4, 0, 29, 0, 1, &HFF,
                                               15, 0, 7, &HD0, 0, 0, 2, 0, 0})
-                    Case &H10
+                    Case &H10 ' LOGIN7
                         If Not Login(message, out) Then
                             Send(out)
                             Exit Do
@@ -98,7 +98,6 @@ Class Session
                 End Select
                 Send(out)
             Loop
-        Catch ex As EndOfStreamException
         Catch ex As IOException
         Catch ex As Exception
             Console.WriteLine(ex)
