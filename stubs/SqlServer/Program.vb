@@ -209,7 +209,7 @@ Class Session
         Run(out, CStr(values(0)), parameters, status)
     End Sub
 
-    ''' <summary>One RPC parameter's value: text, or a whole or floating-point number.</summary>
+    ''' <summary>One RPC parameter's value, which is text.</summary>
     Private Shared Function ReadValue(message As Byte(), ByRef at As Integer) As Object
         Dim kind = message(at)
         Select Case kind
@@ -234,20 +234,8 @@ Class Session
                     at += length
                 End If
                 Return If((kind And &H40) <> 0, Encoding.Unicode, Encoding.Latin1).GetString(bytes.ToArray())
-            Case &H26, &H68, &H6D ' INTN, BITN, FLTN
-                Dim size = message(at + 2)
-                at += 3 + size
-                Select Case If(size = 0, 0, kind * 16 + size)
-                    Case 0 : Return DBNull.Value
-                    Case &H261, &H681 : Return message(at - 1)
-                    Case &H262 : Return BitConverter.ToInt16(message, at - 2)
-                    Case &H264 : Return BitConverter.ToInt32(message, at - 4)
-                    Case &H268 : Return BitConverter.ToInt64(message, at - 8)
-                    Case &H6D4 : Return BitConverter.ToSingle(message, at - 4)
-                    Case Else : Return BitConverter.ToDouble(message, at - 8)
-                End Select
             Case Else
-                Throw New NotSupportedException("The stand-in takes text and number parameters only, not type 0x" & kind.ToString("X2"))
+                Throw New NotSupportedException("The stand-in takes text parameters only, not type 0x" & kind.ToString("X2"))
         End Select
     End Function
 
