@@ -23,15 +23,15 @@ Module Program
         Loop
     End Sub
 
-    ' SQL Server Browser: a request (0x04 and an instance name, or 0x02/0x03 for all) is answered
-    ' with 0x05, the length, and the instance's description with its TCP port.
+    ' SQL Server Browser: a request (0x04 and an instance name) is answered with 0x05, the length,
+    ' and the instance's description with its TCP port.
     Private Sub AnswerBrowser()
         Using udp As New UdpClient(New IPEndPoint(IPAddress.Loopback, 1434))
             Do
                 Dim from As IPEndPoint = Nothing
                 Dim request = udp.Receive(from)
-                If request.Length = 0 OrElse request(0) < 2 OrElse request(0) > 4 Then Continue Do
-                Dim instance = If(request(0) = 4, Encoding.ASCII.GetString(request, 1, request.Length - 1).TrimEnd(ChrW(0)), "MSSQLSERVER")
+                If request.Length = 0 OrElse request(0) <> 4 Then Continue Do
+                Dim instance = Encoding.ASCII.GetString(request, 1, request.Length - 1).TrimEnd(ChrW(0))
                 Dim text = Encoding.ASCII.GetBytes("ServerName;" & Dns.GetHostName() & ";InstanceName;" & instance &
                                                    ";IsClustered;No;Version;15.0.2000.5;tcp;" & TdsPort & ";;")
                 Dim response(text.Length + 2) As Byte
