@@ -494,7 +494,7 @@ Public Class SQLServerViewer
             ' obj is passed ByVal, so this clears only the local copy; the caller's variable still
             ' holds its reference.
             obj = Nothing
-        Catch ex As IOException
+        Catch ex As Exception
             obj = Nothing
         Finally
             ' Finally forces a garbage collection on every call, whether or not the release

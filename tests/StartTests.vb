@@ -36,8 +36,7 @@ Public Class StartTests
     <Fact>
     Public Sub ExportToExcelPutsHeadersAndCellsInANamedSheet()
         Using form As New SQLServerViewer
-            ' releaseObject's Marshal.ReleaseComObject throws here, as there is no COM.
-            Record.Exception(Sub() form.ExportToExcel(Grid(), "Logs"))
+            form.ExportToExcel(Grid(), "Logs")
         End Using
         Dim sheet = New Excel.Application().Workbooks.Last().Sheets("Logs")
         Assert.Equal({"First", "Second", "1", "x", "2", "y"},
