@@ -177,6 +177,22 @@ Public Class DatabaseJobTests
     End Sub
 
     <Fact>
+    Public Sub SqlTabStartingCommandGathersTheMatchingLogItems()
+        Fresh("viewer_a")
+        Query("viewer_a", "CREATE TABLE LogItem (LogItemID INT, Message VARCHAR(100)); " &
+              "INSERT INTO LogItem VALUES (1, 'assembly not found'), (2, 'all well')")
+        Using form = Connect("viewer_a", shown)
+            Find(Of TextBox)(form, "TextBox11").Text = "viewer_a"
+            Find(Of CheckBox)(form, "CheckBox2").Checked = True
+            Assert.Empty(Click(form, "Button7"))
+            Dim row = Assert.Single(Find(Of DataGridView)(form, "DataGridView4").Rows.Cast(Of DataGridViewRow))
+            Assert.Equal({"viewer_a", "1", "assembly not found"}, row.Cells.Cast(Of DataGridViewCell).Select(Function(cell) cell.Value.ToString()))
+            Assert.Equal("1 items", Find(Of Label)(form, "Label13").Text)
+            Assert.Equal("", Find(Of TextBox)(form, "TextBox12").Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SqlTabPresetFillsTheCommandAndSites()
         Query("master", "DROP DATABASE IF EXISTS EDTV2; CREATE DATABASE EDTV2; " &
               "CREATE TABLE EDTV2.SourceConfiguration (SourceID INT); INSERT INTO EDTV2.SourceConfiguration VALUES (1), (2), (2)")

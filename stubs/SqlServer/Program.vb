@@ -296,6 +296,8 @@ Class Session
             "FROM information_schema.triggers WHERE TRIGGER_SCHEMA = DATABASE()) AS triggers", RegexOptions.IgnoreCase)
         sql = Regex.Replace(sql, "\bdb_name\(\)", "DATABASE()", RegexOptions.IgnoreCase)
         sql = Regex.Replace(sql, "(`dbo`|\bdbo)\.", "", RegexOptions.IgnoreCase)
+        ' A bare * after other select items needs its table's name: SELECT a, * FROM t becomes a, t.*.
+        sql = Regex.Replace(sql, ",(\s*)\*(\s+FROM\s+(`[^`]*`|\w+)(?=\s*(;|$|\b(WHERE|GROUP|ORDER|LIMIT)\b)))", ",$1$3.*$2", RegexOptions.IgnoreCase)
         ' Use [db] <batch>: in MariaDB, USE is a statement of its own.
         Dim use = Regex.Match(sql, "^\s*use\s+(`[^`]*`|\w+)\s*;?(.*)$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
         If use.Success Then Return "USE " & use.Groups(1).Value & ";" & Translate(use.Groups(2).Value)
