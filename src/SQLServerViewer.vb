@@ -445,6 +445,9 @@ Public Class SQLServerViewer
         'Update name of Sheet 
         ExcelSheet.Name = SheetName
 
+        'Show the workbook, so the user can save it and close Excel
+        ExcelApp.Visible = True
+
         'Release and Return
         releaseObject(ExcelApp)
         releaseObject(ExcelBook)

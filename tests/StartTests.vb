@@ -38,7 +38,9 @@ Public Class StartTests
         Using form As New SQLServerViewer
             form.ExportToExcel(Grid(), "Logs")
         End Using
-        Dim sheet = New Excel.Application().Workbooks.Last().Sheets("Logs")
+        Dim excelApp As New Excel.Application
+        Assert.True(excelApp.Visible)
+        Dim sheet = excelApp.Workbooks.Last().Sheets("Logs")
         Assert.Equal({"First", "Second", "1", "x", "2", "y"},
                      {sheet.Cells(1, 1), sheet.Cells(1, 2), sheet.Cells(2, 1), sheet.Cells(2, 2), sheet.Cells(3, 1), sheet.Cells(3, 2)})
     End Sub

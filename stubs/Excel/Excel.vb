@@ -5,11 +5,22 @@
 
 Public Class Application
     Private Shared ReadOnly OpenWorkbooks As New Workbooks
+    Private Shared Shown As Boolean
 
     Public ReadOnly Property Workbooks As Workbooks
         Get
             Return OpenWorkbooks
         End Get
+    End Property
+
+    ' Excel started by a program stays hidden until it is made visible.
+    Public Property Visible As Boolean
+        Get
+            Return Shown
+        End Get
+        Set(value As Boolean)
+            Shown = value
+        End Set
     End Property
 End Class
 
