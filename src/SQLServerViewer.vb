@@ -66,8 +66,8 @@ Public Class SQLServerViewer
             con.Open()
 
             ' TextBox5 must hold a whole number. For example, "1000" with table LogItem gives
-            ' "SELECT Top 1000 * FROM LogItem".
-            Dim strSQL As String = ("SELECT Top " & TextBox5.Text & " * FROM " & ComboBox1.Text)
+            ' "SELECT Top 1000 * FROM [LogItem]".
+            Dim strSQL As String = ("SELECT Top " & TextBox5.Text & " * FROM [" & ComboBox1.Text.Replace("]", "]]") & "]")
 
             Dim comm As SqlCommand = New SqlCommand()
             With comm
@@ -161,6 +161,7 @@ Public Class SQLServerViewer
 
                     con.Close()
                 Catch ex As Exception
+                    con.Close()
                     'if a file errors add the file name to the error list
                     TextBox8.Text = TextBox8.Text & vbNewLine & site
 
@@ -217,8 +218,9 @@ Public Class SQLServerViewer
         cleardgv(DataGridView2)
         For Each database As String In alldb
             'find each row that has a value and add db_name to no list
+            Dim con As SqlConnection = Nothing
             Try
-                Dim con As SqlConnection = _
+                con = _
                        New SqlConnection("data source=" & ComboBox4.Text & ";initial catalog=" & database.Trim & ";User ID=" & TextBox3.Text & ";Password=" & TextBox4.Text & ";Connect Timeout=120")
                 con.Open()
 
@@ -247,6 +249,7 @@ Public Class SQLServerViewer
 
                 con.Close()
             Catch ex As Exception
+                If con IsNot Nothing Then con.Close()
                 MsgBox(ex.Message)
                 ' A failure stops the loop, so only databases checked before it can appear in the
                 ' result list.
@@ -516,12 +519,14 @@ Public Class SQLServerViewer
         Dim attachDoc As New System.Net.Mail.Attachment(attachment)
         MailMsg = New System.Net.Mail.MailMessage
         MailMsg.From = New System.Net.Mail.MailAddress(FromAddress)
-        MailMsg.To.Add("support@example-clinic.example")
-        MailMsg.Subject = "Automated email from IM logging server"
+        MailMsg.To.Add(ToAddress)
+        MailMsg.Subject = Subject
         MailMsg.IsBodyHtml = False
-        MailMsg.Body = "See attached"
+        MailMsg.Body = Body
         MailMsg.Attachments.Add(attachDoc)
         SmtpMail.Send(MailMsg)
+        MailMsg.Dispose()
+        SmtpMail.Dispose()
     End Sub
 
     Private Sub RunSQLFile(ByVal Location As String)
@@ -550,6 +555,7 @@ Public Class SQLServerViewer
         comm.Dispose()
         comm = Nothing
 
+        con.Close()
     End Sub
 
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
