@@ -21,7 +21,7 @@ Public Class SQLServerViewer
 
             Dim comm As SqlCommand = New SqlCommand()
             With comm
-                .CommandText = strSQL.ToString
+                .CommandText = strSQL
                 .CommandType = CommandType.Text
                 ' The string is converted to a whole number of seconds when assigned.
                 .CommandTimeout = "10"
@@ -71,7 +71,7 @@ Public Class SQLServerViewer
 
             Dim comm As SqlCommand = New SqlCommand()
             With comm
-                .CommandText = strSQL.ToString
+                .CommandText = strSQL
                 .CommandType = CommandType.Text
                 .CommandTimeout = "30"
                 .Connection = con
@@ -107,7 +107,7 @@ Public Class SQLServerViewer
 
             Dim comm As SqlCommand = New SqlCommand()
             With comm
-                .CommandText = strSQL.ToString
+                .CommandText = strSQL
                 .CommandType = CommandType.Text
                 .CommandTimeout = "30"
                 .Connection = con
@@ -143,7 +143,7 @@ Public Class SQLServerViewer
 
                     Dim comm As SqlCommand = New SqlCommand()
                     With comm
-                        .CommandText = strSQL.ToString
+                        .CommandText = strSQL
                         .CommandType = CommandType.Text
                         .CommandTimeout = "120"
                         .Connection = con
@@ -230,7 +230,7 @@ Public Class SQLServerViewer
 
                 Dim comm As SqlCommand = New SqlCommand()
                 With comm
-                    .CommandText = strSQL.ToString
+                    .CommandText = strSQL
                     .CommandType = CommandType.Text
                     .CommandTimeout = "120"
                     .Connection = con
@@ -329,7 +329,7 @@ Public Class SQLServerViewer
 
                     Dim comm As SqlCommand = New SqlCommand()
                     With comm
-                        .CommandText = strSQL.ToString
+                        .CommandText = strSQL
                         .CommandType = CommandType.Text
                         .CommandTimeout = "120"
                         .Connection = con
@@ -464,7 +464,7 @@ Public Class SQLServerViewer
         ' field is followed by a tab and each line ends with CR LF. For example, headers A and B
         ' give "A<tab>B<tab>" then CR LF.
         For i As Integer = 0 To dGV.Columns.Count - 1
-            str2 = str2.ToString() & Convert.ToString(dGV.Columns(i).HeaderText) & vbTab
+            str2 = str2 & dGV.Columns(i).HeaderText & vbTab
         Next
 
         '<Putting each row of data into str string variable.>
@@ -474,7 +474,7 @@ Public Class SQLServerViewer
             Dim str1 As String = ""
             For k As Integer = 0 To dGV.Rows(j).Cells.Count - 1
                 ' Convert.ToString turns Nothing and DBNull into an empty field.
-                str1 = str1.ToString() & Convert.ToString(dGV.Rows(j).Cells(k).Value) & vbTab
+                str1 = str1 & Convert.ToString(dGV.Rows(j).Cells(k).Value) & vbTab
             Next
             str = str & str1 & vbCr & vbLf
         Next
@@ -541,7 +541,7 @@ Public Class SQLServerViewer
         'run the script file
         Dim comm As SqlCommand = New SqlCommand()
         With comm
-            .CommandText = text.ToString
+            .CommandText = text
             .CommandType = CommandType.Text
             .CommandTimeout = "120"
             .Connection = con
@@ -581,7 +581,7 @@ Public Class SQLServerViewer
             ' the server error is shown instead of Done.
             Dim comm As SqlCommand = New SqlCommand()
             With comm
-                .CommandText = strSQL.ToString
+                .CommandText = strSQL
                 .CommandType = CommandType.Text
                 .CommandTimeout = "30"
                 .Connection = con
@@ -616,7 +616,7 @@ Public Class SQLServerViewer
             ' containing GO lines is rejected by the server.
             Dim comm As SqlCommand = New SqlCommand()
             With comm
-                .CommandText = strSQL.ToString
+                .CommandText = strSQL
                 .CommandType = CommandType.Text
                 .CommandTimeout = "30"
                 .Connection = con
@@ -650,7 +650,7 @@ Public Class SQLServerViewer
 
             Dim comm As SqlCommand = New SqlCommand()
             With comm
-                .CommandText = strSQL.ToString
+                .CommandText = strSQL
                 .CommandType = CommandType.Text
                 .CommandTimeout = "30"
                 .Connection = con
@@ -691,7 +691,7 @@ Public Class SQLServerViewer
 
                 Dim comm As SqlCommand = New SqlCommand()
                 With comm
-                    .CommandText = strSQL.ToString
+                    .CommandText = strSQL
                     .CommandType = CommandType.Text
                     .CommandTimeout = "30"
                     .Connection = con
@@ -722,7 +722,7 @@ Public Class SQLServerViewer
 
                 Dim comm As SqlCommand = New SqlCommand()
                 With comm
-                    .CommandText = strSQL.ToString
+                    .CommandText = strSQL
                     .CommandType = CommandType.Text
                     .CommandTimeout = "30"
                     .Connection = con
@@ -753,7 +753,7 @@ Public Class SQLServerViewer
 
                 Dim comm As SqlCommand = New SqlCommand()
                 With comm
-                    .CommandText = strSQL.ToString
+                    .CommandText = strSQL
                     .CommandType = CommandType.Text
                     .CommandTimeout = "30"
                     .Connection = con
@@ -789,7 +789,7 @@ Public Class SQLServerViewer
 
             Dim comm As SqlCommand = New SqlCommand()
             With comm
-                .CommandText = strSQL.ToString
+                .CommandText = strSQL
                 .CommandType = CommandType.Text
                 .CommandTimeout = "30"
                 .Connection = con
@@ -869,7 +869,7 @@ Public Class SQLServerViewer
 
                     Dim comm As SqlCommand = New SqlCommand()
                     With comm
-                        .CommandText = strSQL.ToString
+                        .CommandText = strSQL
                         .CommandType = CommandType.Text
                         .CommandTimeout = "120"
                         .Connection = con
