@@ -23,8 +23,7 @@ Public Class SQLServerViewer
             With comm
                 .CommandText = strSQL
                 .CommandType = CommandType.Text
-                ' The string is converted to a whole number of seconds when assigned.
-                .CommandTimeout = "10"
+                .CommandTimeout = 10
                 .Connection = con
             End With
 
@@ -73,7 +72,7 @@ Public Class SQLServerViewer
             With comm
                 .CommandText = strSQL
                 .CommandType = CommandType.Text
-                .CommandTimeout = "30"
+                .CommandTimeout = 30
                 .Connection = con
             End With
 
@@ -109,7 +108,7 @@ Public Class SQLServerViewer
             With comm
                 .CommandText = strSQL
                 .CommandType = CommandType.Text
-                .CommandTimeout = "30"
+                .CommandTimeout = 30
                 .Connection = con
             End With
 
@@ -145,7 +144,7 @@ Public Class SQLServerViewer
                     With comm
                         .CommandText = strSQL
                         .CommandType = CommandType.Text
-                        .CommandTimeout = "120"
+                        .CommandTimeout = 120
                         .Connection = con
                     End With
 
@@ -232,7 +231,7 @@ Public Class SQLServerViewer
                 With comm
                     .CommandText = strSQL
                     .CommandType = CommandType.Text
-                    .CommandTimeout = "120"
+                    .CommandTimeout = 120
                     .Connection = con
                     ' The trigger name is passed as a parameter, so ComboBox2's text is matched as
                     ' a value.
@@ -331,7 +330,7 @@ Public Class SQLServerViewer
                     With comm
                         .CommandText = strSQL
                         .CommandType = CommandType.Text
-                        .CommandTimeout = "120"
+                        .CommandTimeout = 120
                         .Connection = con
                     End With
 
@@ -543,7 +542,7 @@ Public Class SQLServerViewer
         With comm
             .CommandText = text
             .CommandType = CommandType.Text
-            .CommandTimeout = "120"
+            .CommandTimeout = 120
             .Connection = con
         End With
 
@@ -583,7 +582,7 @@ Public Class SQLServerViewer
             With comm
                 .CommandText = strSQL
                 .CommandType = CommandType.Text
-                .CommandTimeout = "30"
+                .CommandTimeout = 30
                 .Connection = con
             End With
 
@@ -618,7 +617,7 @@ Public Class SQLServerViewer
             With comm
                 .CommandText = strSQL
                 .CommandType = CommandType.Text
-                .CommandTimeout = "30"
+                .CommandTimeout = 30
                 .Connection = con
             End With
 
@@ -652,7 +651,7 @@ Public Class SQLServerViewer
             With comm
                 .CommandText = strSQL
                 .CommandType = CommandType.Text
-                .CommandTimeout = "30"
+                .CommandTimeout = 30
                 .Connection = con
             End With
 
@@ -693,7 +692,7 @@ Public Class SQLServerViewer
                 With comm
                     .CommandText = strSQL
                     .CommandType = CommandType.Text
-                    .CommandTimeout = "30"
+                    .CommandTimeout = 30
                     .Connection = con
                 End With
 
@@ -724,7 +723,7 @@ Public Class SQLServerViewer
                 With comm
                     .CommandText = strSQL
                     .CommandType = CommandType.Text
-                    .CommandTimeout = "30"
+                    .CommandTimeout = 30
                     .Connection = con
                 End With
 
@@ -755,7 +754,7 @@ Public Class SQLServerViewer
                 With comm
                     .CommandText = strSQL
                     .CommandType = CommandType.Text
-                    .CommandTimeout = "30"
+                    .CommandTimeout = 30
                     .Connection = con
                 End With
 
@@ -791,7 +790,7 @@ Public Class SQLServerViewer
             With comm
                 .CommandText = strSQL
                 .CommandType = CommandType.Text
-                .CommandTimeout = "30"
+                .CommandTimeout = 30
                 .Connection = con
             End With
 
@@ -871,7 +870,7 @@ Public Class SQLServerViewer
                     With comm
                         .CommandText = strSQL
                         .CommandType = CommandType.Text
-                        .CommandTimeout = "120"
+                        .CommandTimeout = 120
                         .Connection = con
                     End With
 
