@@ -318,13 +318,11 @@ Public Class SQLServerViewer
                     Me.Refresh()
 
                     'Code to run each of the database selected
-                    Dim fromdt As String
-                    fromdt = TextBox10.Text
                     ' Each batch starts with USE so the single master connection switches to the
                     ' listed database. For example, "EDTV2" with "SELECT 1" gives "Use [EDTV2]
                     ' SELECT 1". The switch stays on the connection until the next batch switches
                     ' again.
-                    Dim strSQL As String = "Use [" & filename & "] " & fromdt
+                    Dim strSQL As String = "Use [" & filename & "] " & TextBox10.Text
 
                     Dim comm As SqlCommand = New SqlCommand()
                     With comm
@@ -516,7 +514,6 @@ Public Class SQLServerViewer
         SmtpMail.Host = "mail.example-clinic.example"
 
         Dim attachDoc As New System.Net.Mail.Attachment(attachment)
-        MailMsg = New System.Net.Mail.MailMessage
         MailMsg.From = New System.Net.Mail.MailAddress(FromAddress)
         MailMsg.To.Add(ToAddress)
         MailMsg.Subject = Subject
@@ -859,12 +856,10 @@ Public Class SQLServerViewer
                     Me.Refresh()
 
                     'Code to run each of the database selected
-                    Dim fromdt As String
-                    fromdt = TextBox19.Text
                     ' Every occurrence of DATABASENAMEHERE is replaced, matched case-sensitively.
                     ' For example, "create database DATABASENAMEHERE" with "Site01" gives "create
                     ' database Site01".
-                    Dim strSQL As String = fromdt.Replace("DATABASENAMEHERE", dbname.Trim)
+                    Dim strSQL As String = TextBox19.Text.Replace("DATABASENAMEHERE", dbname.Trim)
 
                     Dim comm As SqlCommand = New SqlCommand()
                     With comm
