@@ -270,24 +270,24 @@ Public Class SQLServerViewer
         Next
     End Sub
 
-    Private Sub cleardgv(ByVal DataGridViewName As DataGridView)
+    Private Sub cleardgv(ByVal dGV As DataGridView)
         'to ensure it always clears
         Try
             ' Unbinding comes first because Rows.Clear throws while a DataSource is set. Each step
             ' has its own Try so a failure in one still lets the rest run.
-            DataGridViewName.DataSource = Nothing
+            dGV.DataSource = Nothing
         Catch ex As Exception
 
         End Try
         Try
-            DataGridViewName.Rows.Clear()
+            dGV.Rows.Clear()
         Catch ex As Exception
 
         End Try
         Try
             ' This removes columns added by hand, such as the Database column from Button6, which
             ' unbinding alone leaves in place.
-            DataGridViewName.Columns.Clear()
+            dGV.Columns.Clear()
         Catch ex As Exception
 
         End Try
@@ -308,13 +308,13 @@ Public Class SQLServerViewer
             con.Open()
 
             'Check each file 
-            For Each filename As String In TextBox11.Lines
+            For Each site As String In TextBox11.Lines
                 ' A failure for one database is caught here so the run carries on with the next.
                 ' The failing name is appended to TextBox12, which is never cleared, so names from
                 ' earlier runs stay.
                 Try
                     'Display the current file in the title bar
-                    Me.Text = "SQL Server Viewer - " & filename
+                    Me.Text = "SQL Server Viewer - " & site
                     Me.Refresh()
 
                     'Code to run each of the database selected
@@ -322,7 +322,7 @@ Public Class SQLServerViewer
                     ' listed database. For example, "EDTV2" with "SELECT 1" gives "Use [EDTV2]
                     ' SELECT 1". The switch stays on the connection until the next batch switches
                     ' again.
-                    Dim strSQL As String = "Use [" & filename & "] " & TextBox10.Text
+                    Dim strSQL As String = "Use [" & site & "] " & TextBox10.Text
 
                     Dim comm As SqlCommand = New SqlCommand()
                     With comm
@@ -372,15 +372,15 @@ Public Class SQLServerViewer
                     comm = Nothing
                 Catch ex As Exception
                     'if a file errors add the file name to the error list
-                    TextBox12.Text = TextBox12.Text & vbNewLine & filename
+                    TextBox12.Text = TextBox12.Text & vbNewLine & site
 
                     If CheckBox2.Checked = True Then
-                        MsgBox(filename & ": " & ex.Message)
+                        MsgBox(site & ": " & ex.Message)
                     End If
                 End Try
 
                 'Display the current file in the title bar
-                Me.Text = "SQL Server Viewer - " & filename
+                Me.Text = "SQL Server Viewer - " & site
                 Me.Refresh()
 
             Next
@@ -455,25 +455,25 @@ Public Class SQLServerViewer
     End Sub
 
     Public Sub ExportToExcelAndSave(ByVal dGV As DataGridView, ByVal SheetName As String, ByVal outputPath As String)
-        Dim str As String = ""
-        Dim str2 As String = ""
+        Dim text As String = ""
+        Dim header As String = ""
         ' The output is tab-separated text: one header line, then one line per grid row. Each
         ' field is followed by a tab and each line ends with CR LF. For example, headers A and B
         ' give "A<tab>B<tab>" then CR LF.
         For i As Integer = 0 To dGV.Columns.Count - 1
-            str2 = str2 & dGV.Columns(i).HeaderText & vbTab
+            header = header & dGV.Columns(i).HeaderText & vbTab
         Next
 
-        '<Putting each row of data into str string variable.>
+        '<Putting each row of data into text string variable.>
 
-        str = str & str2 + vbCr & vbLf
+        text = text & header + vbCr & vbLf
         For j As Integer = 0 To dGV.RowCount - 1
-            Dim str1 As String = ""
+            Dim line As String = ""
             For k As Integer = 0 To dGV.Rows(j).Cells.Count - 1
                 ' Convert.ToString turns Nothing and DBNull into an empty field.
-                str1 = str1 & Convert.ToString(dGV.Rows(j).Cells(k).Value) & vbTab
+                line = line & Convert.ToString(dGV.Rows(j).Cells(k).Value) & vbTab
             Next
-            str = str & str1 & vbCr & vbLf
+            text = text & line & vbCr & vbLf
         Next
 
         'CREATE EXCEL AND TYPE SET HERE IS EXCEL 97-2003
@@ -481,11 +481,11 @@ Public Class SQLServerViewer
         Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding(1254)
         ' The bytes use code page 1254; characters it can't represent are written as question
         ' marks.
-        Dim tl As Byte() = enc.GetBytes(str)
+        Dim bytes As Byte() = enc.GetBytes(text)
         ' FileMode.Create overwrites any existing file at outputPath.
         Dim fs As FileStream = New FileStream(outputPath, FileMode.Create)
         Dim bw As BinaryWriter = New BinaryWriter(fs)
-        bw.Write(tl, 0, tl.Length)
+        bw.Write(bytes, 0, bytes.Length)
         bw.Flush()
         bw.Close()
         fs.Close()
